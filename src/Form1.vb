@@ -74,8 +74,8 @@ Public Class Form1
             myTab.TabImage = myImage
             Try
                 ' The image name is resolved against the folder of the registration file.
-                PictureBox1.Load(Path.GetDirectoryName(myTab.Path) & "\" & myTab.TabImage.Path)
-                Dim rasterImage As System.Drawing.Image = System.Drawing.Image.FromFile(Path.GetDirectoryName(myTab.Path) & "\" & myTab.TabImage.Path)
+                PictureBox1.Load(Path.Combine(Path.GetDirectoryName(myTab.Path), myTab.TabImage.Path))
+                Dim rasterImage As System.Drawing.Image = System.Drawing.Image.FromFile(Path.Combine(Path.GetDirectoryName(myTab.Path), myTab.TabImage.Path))
                 myTab.TabImage.Height = rasterImage.Height
                 myTab.TabImage.Width = rasterImage.Width
             Catch ex As Exception
@@ -213,6 +213,7 @@ Public Class Form1
         ' An empty string means the dialog was cancelled, so the current points are kept.
         If Not tvy = "" Then
             mTab = ReadTab(tvy)
+            PrintRecPoints(mTab)
         End If
     End Sub
 
