@@ -8,8 +8,8 @@ Public Class Form1
 
     ''' <summary>
     ''' Reads the registration file's image name and control points, loads the raster, and records
-    ''' its size for the later vertical flip. Malformed lines are reported and skipped, and a
-    ''' missing raster is reported without stopping the read.
+    ''' its size for the later vertical flip. Malformed lines are reported and skipped. A missing
+    ''' raster is reported and Nothing is returned, as the flip can't be made without its height.
     ''' </summary>
     Private Function ReadTab(ByVal MyFile As String) As TAB
 
@@ -44,27 +44,27 @@ Public Class Form1
 
                         ' The first bracket pair holds world coordinates, the second holds image
                         ' coordinates, and a quoted name follows. Each search starts after the
-                        ' previous one, so this order is required. Offsets are held in Byte, which
-                        ' limits them to 0 through 255.
-                        Dim ro1 As Byte = s(0).Trim.IndexOf("(") + 1
-                        Dim ro2 As Byte = s(0).Trim.IndexOf(")", ro1) - 1
-                        Dim rp1 As Byte = s(0).Trim.IndexOf("(", ro2) + 1
-                        Dim rp2 As Byte = s(0).Trim.IndexOf(")", rp1) - 1
+                        ' previous one, so this order is required.
+                        Dim ro1 As Integer = s(0).Trim.IndexOf("(") + 1
+                        Dim ro2 As Integer = s(0).Trim.IndexOf(")", ro1) - 1
+                        Dim rp1 As Integer = s(0).Trim.IndexOf("(", ro2) + 1
+                        Dim rp2 As Integer = s(0).Trim.IndexOf(")", rp1) - 1
 
-                        Dim rn1 As Byte = s(0).Trim.IndexOf(Chr(34), rp2) + 1
-                        Dim rn2 As Byte = s(0).Trim.IndexOf(Chr(34), rn1) - 1
+                        Dim rn1 As Integer = s(0).Trim.IndexOf(Chr(34), rp2) + 1
+                        Dim rn2 As Integer = s(0).Trim.IndexOf(Chr(34), rn1) - 1
                         RecPoint.PointName = s(0).Trim.Substring(rn1, rn2 - rn1 + 1)
-                        ' Coordinate pairs may be separated by a comma or a tab.
+                        ' Coordinate pairs may be separated by a comma or a tab. The numbers are
+                        ' written with a decimal point, whatever the culture.
                         myWorld = s(0).Trim.Substring(ro1, ro2 - ro1 + 1).Split(","c, ControlChars.Tab)
-                        RecPoint.WorldX = myWorld(0)
-                        RecPoint.WorldY = myWorld(1)
+                        RecPoint.WorldX = Double.Parse(myWorld(0), Globalization.CultureInfo.InvariantCulture)
+                        RecPoint.WorldY = Double.Parse(myWorld(1), Globalization.CultureInfo.InvariantCulture)
                         myImageCoords = s(0).Trim.Substring(rp1, rp2 - rp1 + 1).Split(","c, ControlChars.Tab)
-                        RecPoint.ImageX = myImageCoords(0)
-                        RecPoint.ImageY = myImageCoords(1)
+                        RecPoint.ImageX = Double.Parse(myImageCoords(0), Globalization.CultureInfo.InvariantCulture)
+                        RecPoint.ImageY = Double.Parse(myImageCoords(1), Globalization.CultureInfo.InvariantCulture)
 
                         RecPoints.Add(RecPoint)
                     End If
-                Catch ex As Microsoft.VisualBasic.FileIO.MalformedLineException
+                Catch ex As Exception
                     MsgBox("Line " & ex.Message & "is not valid and will be skipped.")
                 End Try
             End While
@@ -75,11 +75,13 @@ Public Class Form1
             Try
                 ' The image name is resolved against the folder of the registration file.
                 PictureBox1.Load(Path.Combine(Path.GetDirectoryName(myTab.Path), myTab.TabImage.Path))
-                Dim rasterImage As System.Drawing.Image = System.Drawing.Image.FromFile(Path.Combine(Path.GetDirectoryName(myTab.Path), myTab.TabImage.Path))
-                myTab.TabImage.Height = rasterImage.Height
-                myTab.TabImage.Width = rasterImage.Width
+                Using rasterImage As System.Drawing.Image = System.Drawing.Image.FromFile(Path.Combine(Path.GetDirectoryName(myTab.Path), myTab.TabImage.Path))
+                    myTab.TabImage.Height = rasterImage.Height
+                    myTab.TabImage.Width = rasterImage.Width
+                End Using
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Raster Bulunamadı")
+                Return Nothing
             End Try
 
             Return myTab
@@ -116,6 +118,7 @@ Public Class Form1
 
             Return True
         Catch ex As Exception
+            FileClose(1)
             MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try
@@ -136,9 +139,7 @@ Public Class Form1
                 mRecPoint = New RectificationPoint
                 mRecPoint.PointName = rcp.PointName
                 ' Swaps the pixel axes and flips the vertical one. With a raster 1000 pixels high,
-                ' a point at ImageX 40, ImageY 250 becomes ImageX 750, ImageY 40. If the raster
-                ' failed to load, Height is never set, so the flip uses that default instead of
-                ' the real height.
+                ' a point at ImageX 40, ImageY 250 becomes ImageX 750, ImageY 40.
                 mRecPoint.ImageX = MyTab.TabImage.Height - rcp.ImageY
                 mRecPoint.ImageY = rcp.ImageX
                 ' World X and Y are swapped along with the pixel axes, so each point keeps its
@@ -213,7 +214,7 @@ Public Class Form1
         ' An empty string means the dialog was cancelled, so the current points are kept.
         If Not tvy = "" Then
             mTab = ReadTab(tvy)
-            PrintRecPoints(mTab)
+            If Not mTab Is Nothing Then PrintRecPoints(mTab)
         End If
     End Sub
 
@@ -249,11 +250,11 @@ Public Class Form1
     Private Function fSave(ByVal myDrePath As String) As String
         Dim tvy As String
         Dim myOp As New SaveFileDialog
-        tvy = myDrePath
+        tvy = ""
         Try
             myOp.Filter = "NetCAD Dre Dosyaları      (*.dre)|*.dre"
             myOp.RestoreDirectory = True
-            myOp.FileName = tvy
+            myOp.FileName = myDrePath
             If myOp.ShowDialog() = DialogResult.OK Then
                 tvy = myOp.FileName
                 Me.Text = My.Application.Info.Title & " - " & myOp.FileName
@@ -264,14 +265,17 @@ Public Class Form1
             myOp.Dispose()
         End Try
 
-        ' If the dialog is cancelled, the suggested path is still returned and used for writing.
+        ' An empty string means the dialog was cancelled.
         Return tvy
     End Function
 
     Private Sub Save()
         If Not mTab Is Nothing Then
             Dim myDRE As DRE = CreateDreFromTab(mTab)
-            Dim myResult As Boolean = WriteDre(myDRE, fSave(myDRE.Path))
+            Dim myDrePath As String = fSave(myDRE.Path)
+            ' Nothing is written when the dialog is cancelled.
+            If myDrePath = "" Then Exit Sub
+            Dim myResult As Boolean = WriteDre(myDRE, myDrePath)
             If myResult = False Then
                 MessageBox.Show("NetCAD Dre oluşturulamadı.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If

@@ -25,6 +25,16 @@ Public Class Form1Tests
         Return target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, args)
     End Function
 
+    ' Closes the next message box or file dialog, as its Cancel or close button would.
+    Private Sub CloseNextDialog()
+        Dim closer As New Timer With {.Interval = 200}
+        AddHandler closer.Tick, Sub()
+                                    Dim dialog As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal)
+                                    If dialog IsNot Nothing Then closer.Dispose() : dialog.Close()
+                                End Sub
+        closer.Start()
+    End Sub
+
     Private Function OpenTab(ByVal form As Form1) As TAB
         Return CType(Run(form, "ReadTab", WriteTab()), TAB)
     End Function
@@ -44,7 +54,11 @@ Public Class Form1Tests
     <Fact()> _
     Public Sub Open_ReadsRasterNameAndPointsAndLoadsRaster()
         Using form As New Form1
+            ' The file's numbers have a decimal point, which a Turkish culture reads as a digit group.
+            Dim culture As Globalization.CultureInfo = Globalization.CultureInfo.CurrentCulture
+            Globalization.CultureInfo.CurrentCulture = New Globalization.CultureInfo("tr-TR")
             Dim myTab As TAB = OpenTab(form)
+            Globalization.CultureInfo.CurrentCulture = culture
 
             Assert.Equal("a.png", myTab.TabImage.Path)
             Assert.Equal(200, myTab.TabImage.Height)
@@ -61,6 +75,20 @@ Public Class Form1Tests
             Assert.Equal("P3", last.PointName)
             Assert.Equal(4419000.0, last.WorldY)
             Assert.Equal(150.0, last.ImageY)
+
+            ' A line without its closing bracket is reported and skipped, and a long name is read.
+            Dim tabPath As String = WriteTab()
+            File.AppendAllLines(tabPath, New String() {"  (483000,4419000 (40,150) Label ""P4"",", _
+                "  (482000,4419000) (40,150) Label """ & New String("Q"c, 300) & """"})
+            CloseNextDialog()
+            myTab = Run(form, "ReadTab", tabPath)
+            Assert.Equal(4, myTab.RectificationPoints.Count)
+            Assert.Equal(New String("Q"c, 300), CType(myTab.RectificationPoints(4), RectificationPoint).PointName)
+
+            ' A missing raster is reported, and nothing is opened that can't be flipped.
+            File.Delete(Path.Combine(mFolder, "a.png"))
+            CloseNextDialog()
+            Assert.Null(Run(form, "ReadTab", tabPath))
         End Using
     End Sub
 
@@ -75,6 +103,13 @@ Public Class Form1Tests
                 "RasterPY1=40", "RasterPX1=150", "HaritaPY1=482000.5", "HaritaPX1=4420000", _
                 "RasterPY2=250", "RasterPX2=150", "HaritaPY2=483000", "HaritaPX2=4420000", _
                 "RasterPY3=250", "RasterPX3=50", "HaritaPY3=483000", "HaritaPX3=4419000"}, File.ReadAllLines(myDre.Path))
+
+            ' Cancelling the save dialog writes nothing.
+            File.Delete(myDre.Path)
+            GetType(Form1).GetField("mTab", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(form, OpenTab(form))
+            CloseNextDialog()
+            form.SaveToolStripMenuItem.PerformClick()
+            Assert.False(File.Exists(myDre.Path))
         End Using
     End Sub
 
