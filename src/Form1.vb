@@ -179,15 +179,15 @@ Public Class Form1
     End Sub
 
     Private Function fOpen() As String
-        Dim tvy As String
+        Dim myFileName As String
         Dim myOp As New OpenFileDialog
         ' varsayılan
-        tvy = ""
+        myFileName = ""
         Try
             myOp.Filter = "MapInfo Tab Dosyaları        (*.tab)|*.TAB"
 
             If myOp.ShowDialog() = DialogResult.OK Then
-                tvy = myOp.FileName
+                myFileName = myOp.FileName
                 Me.Text = My.Application.Info.Title & " - " & myOp.FileName
             End If
         Catch ex As Exception
@@ -195,7 +195,7 @@ Public Class Form1
         Finally
             myOp.Dispose()
         End Try
-        Return tvy
+        Return myFileName
     End Function
 
 #End Region
@@ -210,10 +210,10 @@ Public Class Form1
     End Sub
 
     Private Sub Open()
-        Dim tvy As String = fOpen()
+        Dim myFileName As String = fOpen()
         ' An empty string means the dialog was cancelled, so the current points are kept.
-        If Not tvy = "" Then
-            mTab = ReadTab(tvy)
+        If Not myFileName = "" Then
+            mTab = ReadTab(myFileName)
             If Not mTab Is Nothing Then PrintRecPoints(mTab)
         End If
     End Sub
@@ -248,15 +248,15 @@ Public Class Form1
 #Region "Fonksiyonlar"
 
     Private Function fSave(ByVal myDrePath As String) As String
-        Dim tvy As String
+        Dim myFileName As String
         Dim myOp As New SaveFileDialog
-        tvy = ""
+        myFileName = ""
         Try
             myOp.Filter = "NetCAD Dre Dosyaları      (*.dre)|*.dre"
             myOp.RestoreDirectory = True
             myOp.FileName = myDrePath
             If myOp.ShowDialog() = DialogResult.OK Then
-                tvy = myOp.FileName
+                myFileName = myOp.FileName
                 Me.Text = My.Application.Info.Title & " - " & myOp.FileName
             End If
         Catch ex As Exception
@@ -266,7 +266,7 @@ Public Class Form1
         End Try
 
         ' An empty string means the dialog was cancelled.
-        Return tvy
+        Return myFileName
     End Function
 
     Private Sub Save()
