@@ -162,7 +162,7 @@ Public Class Form1
         Me.PictureBox1.Refresh()
         For Each rc As RectificationPoint In mTab.RectificationPoints
             ' Create pen.
-            Dim blackPen As New Pen(Color.Red, 4)
+            Dim redPen As New Pen(Color.Red, 4)
 
             ' Create font and brush.
             Dim drawFont As New Font("Arial", 16)
