@@ -50,8 +50,8 @@ Public Class Form1
                         Dim rp1 As Integer = s(0).Trim.IndexOf("(", ro2) + 1
                         Dim rp2 As Integer = s(0).Trim.IndexOf(")", rp1) - 1
 
-                        Dim rn1 As Integer = s(0).Trim.IndexOf(Chr(34), rp2) + 1
-                        Dim rn2 As Integer = s(0).Trim.IndexOf(Chr(34), rn1) - 1
+                        Dim rn1 As Integer = s(0).Trim.IndexOf(ControlChars.Quote, rp2) + 1
+                        Dim rn2 As Integer = s(0).Trim.IndexOf(ControlChars.Quote, rn1) - 1
                         RecPoint.PointName = s(0).Trim.Substring(rn1, rn2 - rn1 + 1)
                         ' Coordinate pairs may be separated by a comma or a tab. The numbers are
                         ' written with a decimal point, whatever the culture.
